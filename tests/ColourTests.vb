@@ -31,7 +31,7 @@ Public Class ColourTests
             Assert.Equal(":0104 6694 5331 2613 0000", Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 100)))
             Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 0))
             Panel.LampGets(Sub() Panel.PressOnChart(form, form.PictureBox1.Width - 1, 0))
-            Panel.Raise(form.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Panel.ReleaseOnChart(form)
             Assert.Equal(":0104 1797 4391 3811 0000", Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 100)))
             Assert.Equal("Sigma = 1.00", form.Label23.Text)
         End Using
@@ -47,7 +47,7 @@ Public Class ColourTests
             Assert.Equal(":0104 0000 0729 0518 8275", Panel.LampGets(Sub() Panel.Slide(form.INTbar, 100)))
             Assert.Equal("Flux = 100 %", form.Label24.Text)
             Assert.Equal(":0104 0000 3765 3881 1487", Panel.LampGets(Sub() Panel.PressOnChart(form, form.PictureBox1.Width - 1, 0)))
-            Panel.Raise(form.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Panel.ReleaseOnChart(form)
             Assert.Equal(":0104 0000 1883 1941 0744", Panel.LampGets(Sub() Panel.Slide(form.INTbar, 50)))
             Assert.Equal({"Flux = 50 %", "7.4%"}, {form.Label24.Text, form.Label10.Text})
         End Using
@@ -61,7 +61,7 @@ Public Class ColourTests
             Assert.Equal({"CCT = 10000", "Duv = 0.050", "x = 0.2342", "y = 0.3322", "Flux = 100 %", "Sigma = 0.00"}, {form.Label18.Text, form.Label49.Text, form.Label16.Text, form.Label17.Text, form.Label24.Text, form.Label23.Text})
             Assert.Equal({0, 3765, 3881, 1487}, {form.REDbar.Value, form.GREENbar.Value, form.BLUEbar.Value, form.AMBERbar.Value})
             Assert.True(form.Timer2.Enabled)
-            Panel.Raise(form.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Panel.ReleaseOnChart(form)
             Assert.False(form.Timer2.Enabled)
             ' Left edge, top: 2000 K, Duv +0.05 lies outside the RGB triangle.
             Assert.Equal(":0104 0000 0000 0000 0000", Panel.LampGets(Sub() Panel.PressOnChart(form, 0, 0)))

@@ -57,6 +57,16 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Sub ReadTemperature_OnAFailedPort_Disconnects()
+        Using form As Form1 = Panel.Connect()
+            form.SerialPort1.Close()
+            Assert.Equal("Range is limited", Panel.MessageOf(AddressOf form.Button1.PerformClick))
+            Assert.Equal("LUME-20R lamp is disconnected", form.ToolStripStatusLabel1.Text)
+            Assert.False(form.Button1.Enabled Or form.REDbar.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Sub SaveValues_AsksTheLampToStoreThem()
         Using form As Form1 = Panel.Connect()
             Dim message As String = Nothing

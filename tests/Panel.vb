@@ -14,9 +14,9 @@ Module Panel
         Return form
     End Function
 
-    Function Connect(Optional port As String = LampPort) As Form1
+    Function Connect() As Form1
         Dim form As Form1 = Open()
-        form.PortComboBox.SelectedItem = port
+        form.PortComboBox.SelectedItem = LampPort
         form.Initbutton.PerformClick()
         Return form
     End Function
@@ -35,6 +35,10 @@ Module Panel
     Sub PressOnChart(form As Form1, x As Integer, y As Integer)
         Cursor.Position = form.PictureBox1.PointToScreen(New Point(x, y))
         Raise(form.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
+    Sub ReleaseOnChart(form As Form1)
+        Raise(form.PictureBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Sub
 
     ' Runs the action, lets the form work until the lamp prints the next command it received,
