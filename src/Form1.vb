@@ -116,6 +116,7 @@ Public Class Form1
                 incoming = SerialPort1.ReadLine() 'Read the answer
             Catch ex As Exception 'If can't open the port
                 isopen = False
+                incoming = "" 'No reply, and not the last one of an earlier connection
                 MsgBox("Can't connect to Lume-20R")
             End Try
             ' The handshake counts only if the 8th character of the reply to :0101 is "4". A

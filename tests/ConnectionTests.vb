@@ -16,9 +16,10 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
-    Sub Connect_WhereNoLampAnswers_StaysDisconnected()
+    Sub Connect_WhereNoLampAnswers_AfterALampSession_StaysDisconnected()
         Dim silentPort As String = IO.Ports.SerialPort.GetPortNames().First(Function(name) name <> Panel.LampPort)
-        Using form As Form1 = Panel.Open()
+        Using form As Form1 = Panel.Connect()
+            form.Initbutton.PerformClick()
             form.PortComboBox.SelectedItem = silentPort
             Assert.Equal("Can't connect to Lume-20R", Panel.MessageOf(AddressOf form.Initbutton.PerformClick))
             Assert.False(form.SerialPort1.IsOpen)
