@@ -7,10 +7,11 @@ export DEBIAN_FRONTEND=noninteractive
 apt-get update
 apt-get install -y --no-install-recommends mono-devel libmono-system-windows-forms4.0-cil xvfb xauth socat gcc libc6-dev
 bash stubs/cable.sh
-# Xvfb names its display on fd 3 once it is ready.
-display=$(mktemp)
-Xvfb -displayfd 3 -screen 0 1280x1024x24 3> "$display" > /dev/null 2>&1 &
-xvfb=$!
-trap 'kill $xvfb; rm -f "$display"' EXIT
-for _ in $(seq 100); do [ -s "$display" ] && break; sleep 0.1; done
-DISPLAY=:$(cat "$display") LD_PRELOAD=$PWD/stubs/bin/modemlines.so dotnet test tests
+# Mono's first XOpenDisplay now and then fails on a ready Xvfb ("Could not open display", about
+# one run in forty here); such a run is repeated once.
+log=$(mktemp)
+run_tests() {
+    LD_PRELOAD=$PWD/stubs/bin/modemlines.so xvfb-run -a -s "-screen 0 1280x1024x24" dotnet test tests 2>&1 | tee "$log"
+    return "${PIPESTATUS[0]}"
+}
+run_tests || { grep -q "Could not open display" "$log" && run_tests; }
