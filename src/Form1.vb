@@ -123,88 +123,93 @@ Public Class Form1
             ' failed handshake calls Disconnect, which also closes a port left open by a timed-out
             ' read.
             If SerialPort1.IsOpen And (Mid(incoming, 8, 1) = "4") Then 'If the port is open and LUME is reported...
-                ready = True 'LUME-20R is ready
-                ' Discarding between commands drops stray bytes, so each ReadLine gets the reply
-                ' to the command just sent.
-                SerialPort1.DiscardInBuffer() 'Discards the data from the receive buffer of the SerialPort object.
-                SerialPort1.DiscardOutBuffer() 'Discards the data from the send buffer of the SerialPort object.
-                Initbutton.Text = "Disconnect" 'Change to disconnect button
-                SerialPort1.Write(":0102" & vbCrLf) 'Read lamp temperature
-                incoming = SerialPort1.ReadLine() 'Read answer
-                ' The temperature is the 7th and 8th characters of the reply.
-                Label25.Text = "T = " & Mid(incoming, 7, 2) & " C" 'Temperature to Label 25
-                ToolStripStatusLabel1.Text = "LUME-20R lamp is connected" 'Change text
-                StatusStrip1.BackColor = Color.Green 'Change color
-                Timer1.Start() 'Start timer1
-                PortComboBox.Enabled = False 'Not possible to change port combobox
-                'Show buttons and scrollbars
-                Button1.Enabled = True
-                REDbar.Enabled = True
-                AMBERbar.Enabled = True
-                GREENbar.Enabled = True
-                BLUEbar.Enabled = True
-                CCTbar.Enabled = True
-                SIGMAbar.Enabled = True
-                INTbar.Enabled = True
-                'Clean & open buffers
-                SerialPort1.DiscardInBuffer()
-                SerialPort1.DiscardOutBuffer()
-                SerialPort1.Write(":0103 01" & vbCrLf) 'Read red calibration data
-                incoming = SerialPort1.ReadLine() 'Read answer
-                ' Each reply holds X, Y and Z as five-digit fields at positions 12, 20 and 28, in
-                ' thousandths, so "12345" becomes 12.345.
-                Label2.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X red
-                Label3.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y red
-                Label14.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z red
-                'Clean & open buffers
-                SerialPort1.DiscardInBuffer()
-                SerialPort1.DiscardOutBuffer()
-                SerialPort1.Write(":0103 02" & vbCrLf) 'Read green data
-                incoming = SerialPort1.ReadLine()
-                Label38.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X green
-                Label39.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y green
-                Label40.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z green
-                'Clean & open buffers
-                SerialPort1.DiscardInBuffer()
-                SerialPort1.DiscardOutBuffer()
-                SerialPort1.Write(":0103 03" & vbCrLf) 'Read blue data
-                incoming = SerialPort1.ReadLine()
-                Label42.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X blue
-                Label43.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y blue
-                Label44.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z blue
-                'Clean & open buffers
-                SerialPort1.DiscardInBuffer()
-                SerialPort1.DiscardOutBuffer()
-                SerialPort1.Write(":0103 04" & vbCrLf) 'Read amber data
-                incoming = SerialPort1.ReadLine()
-                Label34.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X amber
-                Label35.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y amber
-                Label36.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z amber
-                'Clean & open buffers
-                SerialPort1.DiscardInBuffer()
-                SerialPort1.DiscardOutBuffer()
+                Try 'The lamp may still fail to answer, or answer a short line, after the handshake
+                    ready = True 'LUME-20R is ready
+                    ' Discarding between commands drops stray bytes, so each ReadLine gets the reply
+                    ' to the command just sent.
+                    SerialPort1.DiscardInBuffer() 'Discards the data from the receive buffer of the SerialPort object.
+                    SerialPort1.DiscardOutBuffer() 'Discards the data from the send buffer of the SerialPort object.
+                    Initbutton.Text = "Disconnect" 'Change to disconnect button
+                    SerialPort1.Write(":0102" & vbCrLf) 'Read lamp temperature
+                    incoming = SerialPort1.ReadLine() 'Read answer
+                    ' The temperature is the 7th and 8th characters of the reply.
+                    Label25.Text = "T = " & Mid(incoming, 7, 2) & " C" 'Temperature to Label 25
+                    ToolStripStatusLabel1.Text = "LUME-20R lamp is connected" 'Change text
+                    StatusStrip1.BackColor = Color.Green 'Change color
+                    Timer1.Start() 'Start timer1
+                    PortComboBox.Enabled = False 'Not possible to change port combobox
+                    'Show buttons and scrollbars
+                    Button1.Enabled = True
+                    REDbar.Enabled = True
+                    AMBERbar.Enabled = True
+                    GREENbar.Enabled = True
+                    BLUEbar.Enabled = True
+                    CCTbar.Enabled = True
+                    SIGMAbar.Enabled = True
+                    INTbar.Enabled = True
+                    'Clean & open buffers
+                    SerialPort1.DiscardInBuffer()
+                    SerialPort1.DiscardOutBuffer()
+                    SerialPort1.Write(":0103 01" & vbCrLf) 'Read red calibration data
+                    incoming = SerialPort1.ReadLine() 'Read answer
+                    ' Each reply holds X, Y and Z as five-digit fields at positions 12, 20 and 28, in
+                    ' thousandths, so "12345" becomes 12.345.
+                    Label2.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X red
+                    Label3.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y red
+                    Label14.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z red
+                    'Clean & open buffers
+                    SerialPort1.DiscardInBuffer()
+                    SerialPort1.DiscardOutBuffer()
+                    SerialPort1.Write(":0103 02" & vbCrLf) 'Read green data
+                    incoming = SerialPort1.ReadLine()
+                    Label38.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X green
+                    Label39.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y green
+                    Label40.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z green
+                    'Clean & open buffers
+                    SerialPort1.DiscardInBuffer()
+                    SerialPort1.DiscardOutBuffer()
+                    SerialPort1.Write(":0103 03" & vbCrLf) 'Read blue data
+                    incoming = SerialPort1.ReadLine()
+                    Label42.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X blue
+                    Label43.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y blue
+                    Label44.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z blue
+                    'Clean & open buffers
+                    SerialPort1.DiscardInBuffer()
+                    SerialPort1.DiscardOutBuffer()
+                    SerialPort1.Write(":0103 04" & vbCrLf) 'Read amber data
+                    incoming = SerialPort1.ReadLine()
+                    Label34.Text = Format(CDbl(Mid(incoming, 12, 5)) / 1000, "00.000") 'X amber
+                    Label35.Text = Format(CDbl(Mid(incoming, 20, 5)) / 1000, "00.000") 'Y amber
+                    Label36.Text = Format(CDbl(Mid(incoming, 28, 5)) / 1000, "00.000") 'Z amber
+                    'Clean & open buffers
+                    SerialPort1.DiscardInBuffer()
+                    SerialPort1.DiscardOutBuffer()
 
-                ' The calibration is parsed back from the label text, so the "00.000" format sets
-                ' its precision.
-                RX = CSng(Label2.Text)
-                RY = CSng(Label3.Text)
-                RZ = CSng(Label14.Text)
-                AX = CSng(Label34.Text)
-                AY = CSng(Label35.Text)
-                AZ = CSng(Label36.Text)
-                GX = CSng(Label38.Text)
-                GY = CSng(Label39.Text)
-                GZ = CSng(Label40.Text)
-                BX = CSng(Label42.Text)
-                BY = CSng(Label43.Text)
-                BZ = CSng(Label44.Text)
+                    ' The calibration is parsed back from the label text, so the "00.000" format sets
+                    ' its precision.
+                    RX = CSng(Label2.Text)
+                    RY = CSng(Label3.Text)
+                    RZ = CSng(Label14.Text)
+                    AX = CSng(Label34.Text)
+                    AY = CSng(Label35.Text)
+                    AZ = CSng(Label36.Text)
+                    GX = CSng(Label38.Text)
+                    GY = CSng(Label39.Text)
+                    GZ = CSng(Label40.Text)
+                    BX = CSng(Label42.Text)
+                    BY = CSng(Label43.Text)
+                    BZ = CSng(Label44.Text)
 
-                ' These are the X + Y + Z sums for each primary, used as the solver's
-                ' denominators. For example, red's chromaticity x is RX / RRR.
-                AAA = AX + AY + AZ
-                RRR = RX + RY + RZ
-                GGG = GX + GY + GZ
-                BBB = BX + BY + BZ
+                    ' These are the X + Y + Z sums for each primary, used as the solver's
+                    ' denominators. For example, red's chromaticity x is RX / RRR.
+                    AAA = AX + AY + AZ
+                    RRR = RX + RY + RZ
+                    GGG = GX + GY + GZ
+                    BBB = BX + BY + BZ
+                Catch ex As Exception
+                    Call Disconnect()
+                    MsgBox("Can't connect to Lume-20R")
+                End Try
             Else
                 Call Disconnect()
             End If

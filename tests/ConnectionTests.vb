@@ -30,6 +30,30 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Sub Connect_ToALampThatAnswersOnlyTheHandshake_Disconnects()
+        ' A second cable, whose lamp end the test holds.
+        Dim cable As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=/dev/ttyUSB21 pty,raw,echo=0,link=/tmp/lume-slow-end") With {.UseShellExecute = False})
+        Try
+            Do Until IO.File.Exists("/dev/ttyUSB21") And IO.File.Exists("/tmp/lume-slow-end")
+                Threading.Thread.Sleep(50)
+            Loop
+            Using lamp As New IO.Ports.SerialPort("/tmp/lume-slow-end") With {.NewLine = vbCrLf}, form As Form1 = Panel.Open()
+                lamp.Open()
+                Dim handshake As Task = Task.Run(Sub() lamp.WriteLine(lamp.ReadLine() & " 04"))
+                form.PortComboBox.SelectedItem = "/dev/ttyUSB21"
+                Assert.Equal("Can't connect to Lume-20R", Panel.MessageOf(AddressOf form.Initbutton.PerformClick))
+                Assert.False(form.SerialPort1.IsOpen)
+                Assert.Equal("LUME-20R lamp is disconnected", form.ToolStripStatusLabel1.Text)
+                Assert.False(form.REDbar.Enabled)
+            End Using
+        Finally
+            cable.Kill()
+            IO.File.Delete("/dev/ttyUSB21")
+            IO.File.Delete("/tmp/lume-slow-end")
+        End Try
+    End Sub
+
+    <Fact>
     Sub Disconnect_ResetsThePanelAndClosesThePort()
         Using form As Form1 = Panel.Connect()
             form.Initbutton.PerformClick()

@@ -72,8 +72,11 @@ Module Panel
                 Next
             End Sub
         closer.Start()
-        action()
-        closer.Dispose()
+        Try
+            action()
+        Finally
+            closer.Dispose()
+        End Try
         Return message
     End Function
 End Module
