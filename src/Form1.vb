@@ -677,7 +677,7 @@ Public Class Form1
             SerialPort1.Write(":0104" & Format(R_val, " 0000") & Format(G_val, " 0000") & Format(B_val, " 0000") & Format(A_val, " 0000") & vbCrLf)
             SerialPort1.DiscardInBuffer()
             SerialPort1.DiscardOutBuffer()
-        Catch ex As System.TimeoutException
+        Catch ex As Exception
             Call Disconnect()
             MsgBox("Range is limited")
         End Try

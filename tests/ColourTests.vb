@@ -15,12 +15,15 @@ Public Class ColourTests
     End Sub
 
     <Fact>
-    Sub CctBar_SendsTheLocusMix_RedFullAt2000K()
+    Sub CctBar_SendsTheLocusMix_RedFullAt2000K_OrDisconnectsWhereThePortFails()
         Using form As Form1 = Panel.Connect()
             form.SIGMAbar.Value = 100
             Assert.Equal(":0104 9999 4208 0128 0000", Panel.LampGets(Sub() Panel.Slide(form.CCTbar, 2000)))
             Assert.Equal({"x = 0.5306", "y = 0.4184", "CCT = 2000", "Duv = 0.000", "100.0%"}, {form.Label16.Text, form.Label17.Text, form.Label18.Text, form.Label49.Text, form.Label9.Text})
             Assert.Equal({9999, 4208, 128, 0}, {form.REDbar.Value, form.GREENbar.Value, form.BLUEbar.Value, form.AMBERbar.Value})
+            form.SerialPort1.Close()
+            Assert.Equal("Range is limited", Panel.MessageOf(Sub() Panel.Slide(form.CCTbar, 3000)))
+            Assert.Equal("LUME-20R lamp is disconnected", form.ToolStripStatusLabel1.Text)
         End Using
     End Sub
 
