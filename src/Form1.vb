@@ -284,11 +284,15 @@ Public Class Form1
 
     Private Sub INTbar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles INTbar.Scroll
         int_val = INTbar.Value / 100
-        ' In chart mode, the levels picked on the chart are scaled by the intensity bar and all
-        ' four are written at once.
+        ' In chart mode, the mixes of the last chart pick are blended by sigma, as picout does,
+        ' scaled by the intensity bar and all four are written at once.
         If sigmalocation = True And intvai = False And sigmavai = True And intvai = False Then
             Label24.Text = "Flux = " & Format(INTbar.Value / 100, "0 %")
             int_val = INTbar.Value / 100
+            R_val = SIGMAbar.Value / 100 * R
+            A_val = (1 - SIGMAbar.Value / 100) * A
+            G_val = SIGMAbar.Value / 100 * G + (1 - SIGMAbar.Value / 100) * GA
+            B_val = SIGMAbar.Value / 100 * B + (1 - SIGMAbar.Value / 100) * BA
             Label9.Text = Format(R_val * INTbar.Value / 100 / 10000, "#0.0%")
             Label10.Text = Format(A_val * INTbar.Value / 100 / 10000, "#0.0%")
             Label11.Text = Format(G_val * INTbar.Value / 100 / 10000, "#0.0%")

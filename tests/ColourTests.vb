@@ -53,6 +53,10 @@ Public Class ColourTests
             Panel.ReleaseOnChart(form)
             Assert.Equal(":0104 0000 1883 1941 0744", Panel.LampGets(Sub() Panel.Slide(form.INTbar, 50)))
             Assert.Equal({"Flux = 50 %", "7.4%"}, {form.Label24.Text, form.Label10.Text})
+            ' Picked at 50 %, then back to 100 %.
+            Panel.LampGets(Sub() Panel.PressOnChart(form, form.PictureBox1.Width - 1, 0))
+            Panel.ReleaseOnChart(form)
+            Assert.Equal(":0104 0000 3765 3881 1487", Panel.LampGets(Sub() Panel.Slide(form.INTbar, 100)))
         End Using
     End Sub
 
