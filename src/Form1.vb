@@ -223,6 +223,7 @@ Public Class Form1
         ' current levels become what it scales.
         intvai = True
         INTbar.Value = 100
+        int_val = 1
         Call Bar_val()
         ' Level 9999 shows as 100.0 %.
         Label9.Text = Format(REDbar.Value / 10000, "#0.0%")
@@ -239,6 +240,7 @@ Public Class Form1
     Private Sub AMBERbar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AMBERbar.Scroll
         intvai = True
         INTbar.Value = 100
+        int_val = 1
         Call Bar_val()
         Label10.Text = Format(AMBERbar.Value / 10000, "#0.0%")
         Try
@@ -252,6 +254,7 @@ Public Class Form1
     Private Sub GREENbar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GREENbar.Scroll
         intvai = True
         INTbar.Value = 100
+        int_val = 1
         Call Bar_val()
         Label11.Text = Format(GREENbar.Value / 10000, "#0.0%")
         Try
@@ -265,6 +268,7 @@ Public Class Form1
     Private Sub BLUEbar_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BLUEbar.Scroll
         intvai = True
         INTbar.Value = 100
+        int_val = 1
         Call Bar_val()
         Label12.Text = Format(BLUEbar.Value / 10000, "#0.0%")
         Try

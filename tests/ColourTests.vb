@@ -33,6 +33,9 @@ Public Class ColourTests
             Assert.Equal(":0104 0000 3002 2874 5540", Panel.LampGets(Sub() Panel.Slide(form.CCTbar, 4000)))
             Assert.Equal(":0104 6694 5331 2613 0000", Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 100)))
             Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 0))
+            ' A flux of 50 %, then a channel bar, which puts the flux back to 100 %.
+            Panel.LampGets(Sub() Panel.Slide(form.INTbar, 50))
+            Panel.LampGets(Sub() Panel.Slide(form.REDbar, 0))
             Panel.LampGets(Sub() Panel.PressOnChart(form, form.PictureBox1.Width - 1, 0))
             Panel.ReleaseOnChart(form)
             Assert.Equal(":0104 1797 4391 3811 0000", Panel.LampGets(Sub() Panel.Slide(form.SIGMAbar, 100)))
