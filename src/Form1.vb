@@ -528,6 +528,8 @@ Public Class Form1
         form_graphics = PictureBox1.CreateGraphics()
 
         form_graphics.DrawEllipse(Pen, cpos.X - 5, cpos.Y - 5, 10, 10)
+        form_graphics.Dispose()
+        Pen.Dispose()
 
         'FOR TESTING 
         Label16.Text = cpos.X / (localpoint.X - 1)
@@ -735,6 +737,7 @@ Public Class Form1
         Label35.Text = "N/A"
         Label36.Text = "N/A"
         Label25.Text = "T = N/A"
+        Timer1.Stop()
     End Sub
 
     Private Sub Colour_val()
