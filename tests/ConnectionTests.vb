@@ -34,12 +34,13 @@ Public Class ConnectionTests
         ' A second cable, whose lamp end the test holds.
         Dim cable As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=/dev/ttyUSB21 pty,raw,echo=0,link=/tmp/lume-slow-end") With {.UseShellExecute = False})
         Try
-            Do Until IO.File.Exists("/dev/ttyUSB21") And IO.File.Exists("/tmp/lume-slow-end")
+            Dim until As Date = Now.AddSeconds(5)
+            Do Until IO.File.Exists("/dev/ttyUSB21") And IO.File.Exists("/tmp/lume-slow-end") Or Now > until
                 Threading.Thread.Sleep(50)
             Loop
             Using lamp As New IO.Ports.SerialPort("/tmp/lume-slow-end") With {.NewLine = vbCrLf}, form As Form1 = Panel.Open()
                 lamp.Open()
-                Dim handshake As Task = Task.Run(Sub() lamp.WriteLine(lamp.ReadLine() & " 04"))
+                Task.Run(Sub() lamp.WriteLine(lamp.ReadLine() & " 04"))
                 form.PortComboBox.SelectedItem = "/dev/ttyUSB21"
                 Assert.Equal("Can't connect to Lume-20R", Panel.MessageOf(AddressOf form.Initbutton.PerformClick))
                 Assert.False(form.SerialPort1.IsOpen)

@@ -8,7 +8,9 @@ Module Panel
     Public Const LampLog As String = "/tmp/lume-lamp.log"
 
     Function Open() As Form1
-        Dim form As New Form1
+        ' At the screen's corner, so the whole chart lies on the screen wherever the window
+        ' manager would have put the form.
+        Dim form As New Form1 With {.StartPosition = FormStartPosition.Manual, .Location = Point.Empty}
         form.Show()
         Application.DoEvents()
         Return form
