@@ -290,9 +290,8 @@ Public Class Form1
         int_val = INTbar.Value / 100
         ' In chart mode, the mixes of the last chart pick are blended by sigma, as picout does,
         ' scaled by the intensity bar and all four are written at once.
-        If sigmalocation = True And intvai = False And sigmavai = True And intvai = False Then
+        If sigmalocation = True And intvai = False And sigmavai = True Then
             Label24.Text = "Flux = " & Format(INTbar.Value / 100, "0 %")
-            int_val = INTbar.Value / 100
             R_val = SIGMAbar.Value / 100 * R
             A_val = (1 - SIGMAbar.Value / 100) * A
             G_val = SIGMAbar.Value / 100 * G + (1 - SIGMAbar.Value / 100) * GA
