@@ -543,11 +543,11 @@ Public Class Form1
         ' bottom, scaled by UV_dev (0.05). The clamp below catches a cursor dragged outside the
         ' picture.
         CCT_dev = -(2 / localpoint.Y) * (cpos.Y - localpoint.Y / 2) * UV_dev 'ok
-        If (CCT_dev < -0.05) Then 'ok
-            CCT_dev = -0.05
+        If (CCT_dev < -UV_dev) Then 'ok
+            CCT_dev = -UV_dev
         End If
-        If (CCT_dev > 0.05) Then 'ok
-            CCT_dev = 0.05
+        If (CCT_dev > UV_dev) Then 'ok
+            CCT_dev = UV_dev
         End If
 
         ucor = 0.46814 * Math.Pow(2.718282, -cct1 / 907.9) + 0.13542 * Math.Pow(2.718282, -cct1 / 2826) + 0.18649
