@@ -292,10 +292,7 @@ Public Class Form1
         ' scaled by the intensity bar and all four are written at once.
         If sigmalocation = True And intvai = False And sigmavai = True Then
             Label24.Text = "Flux = " & Format(INTbar.Value / 100, "0 %")
-            R_val = SIGMAbar.Value / 100 * R
-            A_val = (1 - SIGMAbar.Value / 100) * A
-            G_val = SIGMAbar.Value / 100 * G + (1 - SIGMAbar.Value / 100) * GA
-            B_val = SIGMAbar.Value / 100 * B + (1 - SIGMAbar.Value / 100) * BA
+            Call Sigma_val()
             Label9.Text = Format(R_val * INTbar.Value / 100 / 10000, "#0.0%")
             Label10.Text = Format(A_val * INTbar.Value / 100 / 10000, "#0.0%")
             Label11.Text = Format(G_val * INTbar.Value / 100 / 10000, "#0.0%")
@@ -341,10 +338,7 @@ Public Class Form1
         ' Chart mode reblends the two mixes from the last picout. CCT-bar mode recomputes through
         ' Colourvalues.
         If sigmalocation = True And sigmavai = True Then
-            R_val = SIGMAbar.Value / 100 * R
-            A_val = (1 - SIGMAbar.Value / 100) * A
-            G_val = SIGMAbar.Value / 100 * G + (1 - SIGMAbar.Value / 100) * GA
-            B_val = SIGMAbar.Value / 100 * B + (1 - SIGMAbar.Value / 100) * BA
+            Call Sigma_val()
             R_val = CSng(Format(int_val * R_val, "0000"))
             A_val = CSng(Format(int_val * A_val, "0000"))
             G_val = CSng(Format(int_val * G_val, "0000"))
@@ -617,10 +611,7 @@ Public Class Form1
 
         ' Sigma is the RGB share. Red comes only from the RGB mix, amber only from AGB, and green
         ' and blue from both. Sigma 0.25 gives 25 % of R and 75 % of A.
-        R_val = (SIGMAbar.Value / 100 * R)
-        A_val = ((1 - SIGMAbar.Value / 100) * A)
-        G_val = (SIGMAbar.Value / 100 * G) + ((1 - SIGMAbar.Value / 100) * GA)
-        B_val = (SIGMAbar.Value / 100 * B) + ((1 - SIGMAbar.Value / 100) * BA)
+        Call Sigma_val()
         R_val = (INTbar.Value / 100) * R_val
         A_val = (INTbar.Value / 100) * A_val
         G_val = (INTbar.Value / 100) * G_val
@@ -751,6 +742,14 @@ Public Class Form1
         A_val = AMBERbar.Value
         G_val = GREENbar.Value
         B_val = BLUEbar.Value
+    End Sub
+
+    ' Blends the RGB mix (R, G, B) and the AGB mix (A, GA, BA) of the last chart pick by sigma.
+    Private Sub Sigma_val()
+        R_val = SIGMAbar.Value / 100 * R
+        A_val = (1 - SIGMAbar.Value / 100) * A
+        G_val = SIGMAbar.Value / 100 * G + (1 - SIGMAbar.Value / 100) * GA
+        B_val = SIGMAbar.Value / 100 * B + (1 - SIGMAbar.Value / 100) * BA
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
